@@ -1045,6 +1045,9 @@ Public Class fMain
 
             ' Rebinding replaces all rows, so row heights and colours are set again afterwards.
             gvMain.DataSource = tbl
+            ' Mono's grid makes its bound columns anew on rebinding, so they are laid out again.
+            gvMain.Columns.Remove("MEKAKAKUBUTTAN")
+            Call setgvMain(gvMain, Me.BackColor)
 
             '行間を広げる
             For i = 0 To gvMain.Rows.Count - 1 'データテーブルテーブルの行数を指定
