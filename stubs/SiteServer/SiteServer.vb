@@ -21,17 +21,18 @@ Public Class SiteServer
     Public Sub Start(port As Integer)
         Listener.Prefixes.Add("http://*:" & port & "/")
         Listener.Start()
-        Dim worker As New Threading.Thread(
-            Sub()
-                While Listener.IsListening
-                    Try
-                        Answer(Listener.GetContext())
-                    Catch ex As HttpListenerException
-                    Catch ex As ObjectDisposedException
-                    End Try
-                End While
-            End Sub) With {.IsBackground = True}
-        worker.Start()
+        Listener.BeginGetContext(AddressOf Accept, Nothing)
+    End Sub
+
+    Private Sub Accept(result As IAsyncResult)
+        Dim context As HttpListenerContext
+        Try
+            context = Listener.EndGetContext(result)
+        Catch ex As Exception When TypeOf ex Is HttpListenerException OrElse TypeOf ex Is ObjectDisposedException
+            Return
+        End Try
+        Listener.BeginGetContext(AddressOf Accept, Nothing)
+        Answer(context)
     End Sub
 
     Public Sub [Stop]()
