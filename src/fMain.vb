@@ -869,8 +869,8 @@ Public Class fMain
             fKakakuUpdate.Dispose()
 
             ' After the dialog closes, SYOHIN_MEHANI is reloaded from the database for every grid
-            ' row.
-            For i = 0 To gvMain.Rows.Count - 1
+            ' row but the new-row placeholder.
+            For i = 0 To gvMain.Rows.Count - 2
                 SKU = gvMain.Item("SKU", i).Value
                 tbl = clsTable.getTbDetailsSettei(SKU)
                 For Each RowTbl In tbl.Rows

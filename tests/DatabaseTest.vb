@@ -13,18 +13,6 @@ Public Class DatabaseTest
         Return product
     End Function
 
-    Private Sub AddLog(key As Integer, time As Date)
-        Dim connection As OleDb.OleDbConnection = Table.dbConnection()
-        connection.Open()
-        Dim command As OleDb.OleDbCommand = connection.CreateCommand()
-        command.CommandText = "INSERT INTO TbLog (KEYID, CDATE, MSG) VALUES (?, ?, ?)"
-        command.Parameters.AddWithValue("@KEYID", key)
-        command.Parameters.AddWithValue("@CDATE", CStr(time))
-        command.Parameters.AddWithValue("@MSG", "old")
-        command.ExecuteNonQuery()
-        connection.Close()
-    End Sub
-
     <Fact>
     Public Sub SettingIsUpdatedWhereItsRowExistsAndInsertedWhereNot()
         Assert.True(Table.setTbGlobalData(4, "Number1", "120"))

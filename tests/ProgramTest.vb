@@ -43,7 +43,8 @@ Public MustInherit Class ProgramTest
                 Return
             End If
             If open.Modal AndAlso Answers.Count > 0 Then
-                Answers.Dequeue()(open)
+                Dim answer As Action(Of Form) = Answers.Dequeue()
+                open.BeginInvoke(Sub() answer(open))
                 Return
             End If
         Next
@@ -56,6 +57,23 @@ Public MustInherit Class ProgramTest
         Application.DoEvents()
         Return main
     End Function
+
+    ''' <summary>Raises a protected On... event method of a control, as the user's action does.</summary>
+    Protected Shared Sub Raise(control As Object, method As String, e As EventArgs)
+        control.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {e})
+    End Sub
+
+    Protected Sub AddLog(key As Integer, time As Date)
+        Dim connection As OleDb.OleDbConnection = Table.dbConnection()
+        connection.Open()
+        Dim command As OleDb.OleDbCommand = connection.CreateCommand()
+        command.CommandText = "INSERT INTO TbLog (KEYID, CDATE, MSG) VALUES (?, ?, ?)"
+        command.Parameters.AddWithValue("@KEYID", key)
+        command.Parameters.AddWithValue("@CDATE", CStr(time))
+        command.Parameters.AddWithValue("@MSG", "entry " & key)
+        command.ExecuteNonQuery()
+        connection.Close()
+    End Sub
 
     Protected Sub SetAccount()
         Table.setTbGlobalData(1, "Text1", "seller@example.jp")
