@@ -94,4 +94,23 @@ Public Class DatabaseTest
         Assert.Equal(9999999, KakaKuAdd(102, 9999990))
         Assert.Equal(9999999, KakaKuAdd(100, 9999999))
     End Sub
+
+    <Fact>
+    Public Sub TrialHoldsWhileItsDatesAgreeWithin30DaysAnd500Runs()
+        Assert.True(Table.CheckRegTaiken())
+        Dim installed As Date = CDate(Table.getTbGlobalData(11, "Text1"))
+        Assert.Equal(installed.AddDays(30), CDate(Table.getTbGlobalData(19, "Text1")))
+        Assert.True(Table.CheckRegTaiken())
+        Table.setTbGlobalData(15, "Number1", "501")
+        Assert.False(Table.CheckRegTaiken())
+        Table.setTbGlobalData(15, "Number1", "500")
+        Table.setTbGlobalData(11, "Text1", installed.AddDays(-1))
+        Assert.False(Table.CheckRegTaiken())
+        Table.setRegEdit(Now.AddDays(-31))
+        Assert.False(Table.CheckRegTaiken())
+        Table.setRegEdit(Now.AddDays(-29))
+        Assert.True(Table.CheckRegTaiken())
+        Microsoft.Win32.Registry.LocalMachine.DeleteSubKeyTree("Software\BelleVik")
+        Assert.False(Table.CheckRegTaiken())
+    End Sub
 End Class

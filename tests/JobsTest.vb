@@ -18,6 +18,19 @@ Public Class JobsTest
     End Sub
 
     <Fact>
+    Public Sub StartTitlesBindsKeepsKeyAndSendsAccessLine()
+        Dim main As fMain = StartMain()
+        Dim key As String = Table.getTbGlobalData(12, "Text1")
+        Assert.EndsWith("(1.03)", main.Text)
+        Assert.Equal(1000, main.Width)
+        Assert.Equal(10, key.Length)
+        Assert.NotNull(main.gvMain.Columns("MEKAKAKUBUTTAN"))
+        Assert.Contains("access key=" & key & " version=1.03", Server.Records)
+        Assert.True(main.TimerGo.Enabled)
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
     Public Sub ManualUpdateStoresProductsChangesPricesLogsAndPaints()
         Dim main As fMain = StartUpdated()
         Assert.Equal({"699", "299", "1156", "449", "949"}, {"BV-0001", "BV-0002", "BV-0003", "BV-0004", "BV-0005"}.Select(AddressOf Price))
@@ -207,5 +220,32 @@ Public Class JobsTest
         main.Close()
         Assert.Equal({"価格更新中の時は、終了出来ません。", "価格更新中の時は、終了出来ません。"}, Messages)
         Assert.True(main.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub EverySubScreenIsRefusedWhileBusy()
+        Dim main As fMain = StartUpdated()
+        Table.setTbGlobalData(9, "Number1", "1")
+        main.アカウントSToolStripMenuItem.PerformClick()
+        main.更新価格KToolStripMenuItem.PerformClick()
+        main.詳細設定GToolStripMenuItem1.PerformClick()
+        main.ログToolStripMenuItem.PerformClick()
+        main.ヘルプHToolStripMenuItem.PerformClick()
+        ClickCell(main, "MEKAKAKUBUTTAN", 0)
+        Assert.Equal(Enumerable.Repeat("価格更新中の時は、当画面を開くことは出来ません。", 6), Messages)
+        Assert.Equal("1", Table.getTbGlobalData(9, "Number1"))
+    End Sub
+
+    <Fact>
+    Public Sub NextRunIsTheIntervalAfterStartOrDueTimeButNeverPast()
+        Dim started As Date = Now
+        Dim main As fMain = StartMain()
+        Assert.InRange(CDate(Table.getTbGlobalData(13, "Text1")), started.AddMinutes(60).AddSeconds(-1), Now.AddMinutes(60))
+        SetAccount()
+        main.chkKakakuUpdate.Checked = True
+        Table.setTbGlobalData(13, "Text1", Now.AddMinutes(-90))
+        Dim ticked As Date = Now.AddSeconds(-1)
+        Raise(main.TimerGo, "OnTick", EventArgs.Empty)
+        Assert.InRange(CDate(Table.getTbGlobalData(13, "Text1")), ticked, Now)
     End Sub
 End Class
