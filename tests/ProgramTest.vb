@@ -78,7 +78,7 @@ Public MustInherit Class ProgramTest
     Protected Sub SetAccount()
         Table.setTbGlobalData(1, "Text1", "seller@example.jp")
         Table.setTbGlobalData(2, "Text1", "bellevik")
-        Table.setTbGlobalData(3, "Text1", "ベルヴィック書店")
+        Table.setTbGlobalData(3, "Text1", "Bellevik Books")
         Table.setTbGlobalData(18, "Number1", "0")
     End Sub
 

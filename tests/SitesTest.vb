@@ -46,7 +46,7 @@ Public Class SitesTest
     <Fact>
     Public Sub FreeShippingAndALogoOnlyShopAreRead()
         Dim details As DataRow = StoreProduct("BV-0003")
-        Assert.Equal({"みどり書房", "ロゴ堂", "ベルヴィック書店", ""}, Enumerable.Range(1, 4).Select(Function(i) CStr(details("SYOHIN_KAKAKU_TENPONAM" & i))))
+        Assert.Equal({"みどり書房", "ロゴ堂", "Bellevik Books", ""}, Enumerable.Range(1, 4).Select(Function(i) CStr(details("SYOHIN_KAKAKU_TENPONAM" & i))))
         Assert.Equal({257, 0, 0}, Enumerable.Range(1, 3).Select(Function(i) CInt(details("SYOHIN_SORYO" & i))))
         Assert.Equal({"非常に良い", "新品"}, {CStr(details("SYOHIN_CONDITION1")), CStr(details("SYOHIN_CONDITION2"))})
         Assert.Equal(1500, CInt(details("SYOHIN_MEKAKAKU")))
