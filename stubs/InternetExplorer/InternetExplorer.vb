@@ -133,12 +133,11 @@ Namespace MSHTML
             Dim form As HtmlNode = Node.Ancestors("form").FirstOrDefault()
             Dim type As String = Node.GetAttributeValue("type", If(Node.Name = "button", "submit", "")).ToLower()
             If form Is Nothing OrElse type <> "submit" Then Return
+            Dim inputs As List(Of HtmlNode) = form.Descendants("input").Where(Function(i) i.GetAttributeValue("type", "text").ToLower() <> "submit" OrElse i Is Node).ToList()
+            If Node.Name = "button" Then inputs.Add(Node)
             Dim fields As New List(Of String)
-            For Each input As HtmlNode In form.Descendants("input").Concat({Node})
-                Dim inputType As String = input.GetAttributeValue("type", "text").ToLower()
-                If input.GetAttributeValue("name", "") <> "" AndAlso (inputType <> "submit" OrElse input Is Node) Then
-                    fields.Add(Uri.EscapeDataString(input.GetAttributeValue("name", "")) & "=" & Uri.EscapeDataString(HtmlEntity.DeEntitize(input.GetAttributeValue("value", ""))))
-                End If
+            For Each input As HtmlNode In inputs.Where(Function(i) i.GetAttributeValue("name", "") <> "")
+                fields.Add(Uri.EscapeDataString(input.GetAttributeValue("name", "")) & "=" & Uri.EscapeDataString(HtmlEntity.DeEntitize(input.GetAttributeValue("value", ""))))
             Next
             Dim action As New Uri(Document.Address, HtmlEntity.DeEntitize(form.GetAttributeValue("action", Document.Address.AbsoluteUri)))
             If form.GetAttributeValue("method", "get").ToLower() = "post" Then
