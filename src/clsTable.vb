@@ -56,13 +56,13 @@ Public Class clsTable
     ''' callers cannot tell these cases apart.
     ''' </summary>
     Function getTbGlobalData(lKeyID As Integer, lColumn As String) As String
+        Dim dbConn As System.Data.OleDb.OleDbConnection = Nothing
+        Dim sdr As System.Data.OleDb.OleDbDataReader = Nothing
 
         Try
 
             getTbGlobalData = ""
             Dim OleDbc As New System.Data.OleDb.OleDbCommand
-            Dim dbConn As System.Data.OleDb.OleDbConnection
-            Dim sdr As System.Data.OleDb.OleDbDataReader
             '
             dbConn = dbConnection()
             dbConn.Open()
@@ -95,6 +95,8 @@ Public Class clsTable
 
         Catch ex As Exception
             getTbGlobalData = ""
+            If Not sdr Is Nothing Then sdr.Close()
+            If Not dbConn Is Nothing Then dbConn.Close()
             Call LogWrite(9, "clsTable.vb", "getTbGlobalData", "Exception:" & ex.Message)
             Call ShowMsgBox(9, ex.Message)
         End Try
@@ -106,13 +108,13 @@ Public Class clsTable
     ''' the write ran without an exception.
     ''' </summary>
     Function setTbGlobalData(lKeyID As Integer, lColumn As String, lsetColumn As String) As Boolean
+        Dim dbConn As System.Data.OleDb.OleDbConnection = Nothing
+        Dim sdr As System.Data.OleDb.OleDbDataReader = Nothing
         Try
 
             setTbGlobalData = False
             Dim OleDbc_select As New System.Data.OleDb.OleDbCommand
             Dim OleDbc_insupd As New System.Data.OleDb.OleDbCommand
-            Dim dbConn As System.Data.OleDb.OleDbConnection
-            Dim sdr As System.Data.OleDb.OleDbDataReader
             '
             dbConn = dbConnection()
             dbConn.Open()
@@ -165,6 +167,8 @@ Public Class clsTable
 
         Catch ex As Exception
             setTbGlobalData = False
+            If Not sdr Is Nothing Then sdr.Close()
+            If Not dbConn Is Nothing Then dbConn.Close()
             Call LogWrite(9, "clsTable.vb", "setTbGlobalData", "Exception:" & ex.Message)
             Call ShowMsgBox(9, ex.Message)
         End Try
@@ -180,11 +184,12 @@ Public Class clsTable
     ''' matches and Nothing on failure.
     ''' </summary>
     Function getTbDetailsSettei(Optional lSKU As String = "") As DataTable
+        Dim dbConn As System.Data.OleDb.OleDbConnection = Nothing
 
         Try
 
             getTbDetailsSettei = Nothing
-            Dim dbConn As System.Data.OleDb.OleDbConnection = dbConnection()
+            dbConn = dbConnection()
             Dim oledbc As System.Data.OleDb.OleDbCommand = dbConn.CreateCommand
             Dim oledbd As New System.Data.OleDb.OleDbDataAdapter(oledbc)
             Dim dt As New DataTable
@@ -216,6 +221,7 @@ Public Class clsTable
 
         Catch ex As Exception
             getTbDetailsSettei = Nothing
+            If Not dbConn Is Nothing Then dbConn.Close()
             Call LogWrite(9, "clsTable.vb", "getTbDetailsSettei", "Exception:" & ex.Message)
             Call ShowMsgBox(9, ex.Message)
         End Try
@@ -226,14 +232,14 @@ Public Class clsTable
     ''' numeric and flag columns pass the row's value as is, DBNull included.
     ''' </summary>
     Function setSyohin(lDataRow As System.Data.DataRow) As Boolean
+        Dim dbConn As System.Data.OleDb.OleDbConnection = Nothing
+        Dim sdr As System.Data.OleDb.OleDbDataReader = Nothing
 
         Try
 
             Dim OleDbc_select As New System.Data.OleDb.OleDbCommand
             Dim OleDbc_insupd As New System.Data.OleDb.OleDbCommand
-            Dim dbConn As System.Data.OleDb.OleDbConnection
             Dim sSKU As String
-            Dim sdr As System.Data.OleDb.OleDbDataReader
 
             setSyohin = False
             '
@@ -414,6 +420,8 @@ Public Class clsTable
         Catch ex As Exception
 
             setSyohin = False
+            If Not sdr Is Nothing Then sdr.Close()
+            If Not dbConn Is Nothing Then dbConn.Close()
             Call LogWrite(9, "clsTable.vb", "setSyohin", "Exception:" & ex.Message)
             Call ShowMsgBox(9, ex.Message)
 
@@ -426,10 +434,11 @@ Public Class clsTable
     ''' Removes every row of TbDetailsSettei, not only rows with a given flag.
     ''' </summary>
     Function delSyohin() As Boolean
+        Dim dbConn As System.Data.OleDb.OleDbConnection = Nothing
         Try
             Dim oleDbWk As New System.Data.OleDb.OleDbCommand
             delSyohin = False
-            Dim dbConn As System.Data.OleDb.OleDbConnection = dbConnection()
+            dbConn = dbConnection()
             dbConn.Open()
             oleDbWk = dbConn.CreateCommand
             oleDbWk.CommandText = "delete * " & vbCrLf
@@ -444,6 +453,7 @@ Public Class clsTable
             delSyohin = True
         Catch ex As Exception
             delSyohin = False
+            If Not dbConn Is Nothing Then dbConn.Close()
             Call LogWrite(9, "clsTable.vb", "delSyohin", "Exception:" & ex.Message)
             Call ShowMsgBox(9, ex.Message)
         End Try
@@ -455,17 +465,17 @@ Public Class clsTable
 
 #Region "TBログ書込み"
     Function setTbLog(lMSG As String) As Boolean
+        Dim dbConn As System.Data.OleDb.OleDbConnection = Nothing
+        Dim sdr As System.Data.OleDb.OleDbDataReader = Nothing
 
         Try
 
             setTbLog = False
             Dim OleDbc_select As New System.Data.OleDb.OleDbCommand
             Dim OleDbc_insert As New System.Data.OleDb.OleDbCommand
-            Dim dbConn As System.Data.OleDb.OleDbConnection
             Dim SysDate As DateTime = Date.Now
             Dim iMaxKeyID As Integer
 
-            Dim sdr As System.Data.OleDb.OleDbDataReader
             '
             dbConn = dbConnection()
             dbConn.Open()
@@ -523,6 +533,8 @@ Public Class clsTable
         Catch ex As Exception
 
             setTbLog = False
+            If Not sdr Is Nothing Then sdr.Close()
+            If Not dbConn Is Nothing Then dbConn.Close()
             Call LogWrite(9, "clsTable.vb", "setTbLog", "Exception:" & ex.Message)
             Call ShowMsgBox(9, ex.Message)
 
@@ -533,11 +545,12 @@ Public Class clsTable
     ''' Newest entries first; returns Nothing on failure.
     ''' </summary>
     Function getTbLog() As DataTable
+        Dim dbConn As System.Data.OleDb.OleDbConnection = Nothing
 
         Try
 
             getTbLog = Nothing
-            Dim dbConn As System.Data.OleDb.OleDbConnection = dbConnection()
+            dbConn = dbConnection()
             Dim oledbc As System.Data.OleDb.OleDbCommand = dbConn.CreateCommand
             Dim oledbd As New System.Data.OleDb.OleDbDataAdapter(oledbc)
             Dim dt As New DataTable
@@ -562,6 +575,7 @@ Public Class clsTable
 
         Catch ex As Exception
             getTbLog = Nothing
+            If Not dbConn Is Nothing Then dbConn.Close()
             Call LogWrite(9, "clsTable.vb", "getTbLog", "Exception:" & ex.Message)
             Call ShowMsgBox(9, ex.Message)
         End Try
@@ -569,11 +583,11 @@ Public Class clsTable
     End Function
 
     Function delTbLog() As Boolean
+        Dim dbConn As System.Data.OleDb.OleDbConnection = Nothing
         Try
             delTbLog = False
             Dim oleDbWk As New System.Data.OleDb.OleDbCommand
             Dim SysDate As DateTime = Date.Now
-            Dim dbConn As System.Data.OleDb.OleDbConnection
 
             ' Rows with CDate at or before now minus 180 days are deleted, so roughly the last 180
             ' days stay.
@@ -584,8 +598,9 @@ Public Class clsTable
 
             oleDbWk.CommandText = "delete * " & vbCrLf
             oleDbWk.CommandText = oleDbWk.CommandText & " from TbLog  " & vbCrLf
-            ' The cutoff goes into a # date literal as the culture-formatted string of SysDate.
-            oleDbWk.CommandText = oleDbWk.CommandText & " Where CDate  <= #" & SysDate & "#" & vbCrLf
+            ' The cutoff is passed as a date parameter, so no culture's date format is read.
+            oleDbWk.CommandText = oleDbWk.CommandText & " Where CDate  <= ?" & vbCrLf
+            oleDbWk.Parameters.AddWithValue("@CDate", SysDate)
             oleDbWk.ExecuteNonQuery()
 
             If Not dbConn Is Nothing Then
@@ -597,6 +612,7 @@ Public Class clsTable
 
         Catch ex As Exception
             delTbLog = False
+            If Not dbConn Is Nothing Then dbConn.Close()
             Call LogWrite(9, "clsTable.vb", "delTbLog", "Exception:" & ex.Message)
             Call ShowMsgBox(9, ex.Message)
         End Try

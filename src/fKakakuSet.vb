@@ -32,7 +32,7 @@ Public Class fKakakuSet
 
             Dim objDTab As DataTable
             objDTab = objTbl.getTbDetailsSettei(pSKU)
-            If Not objDTab Is Nothing And objDTab.Rows.Count <> 0 Then
+            If Not objDTab Is Nothing AndAlso objDTab.Rows.Count <> 0 Then
                 ' With several rows, each one overwrites the controls, so the last row's values
                 ' are shown.
                 For Each objDRow As DataRow In objDTab.Rows
@@ -58,8 +58,8 @@ Public Class fKakakuSet
                     txtHigh.Text = strHigh
                 Next
             Else
-                ' With no detail row the dialog shows the shared option, but saving writes
-                ' nothing.
+                ' With no detail row, or no table from a failed lookup, the dialog shows the shared
+                ' option, but saving writes nothing.
                 rdoKyotu.Checked = True
             End If
 
@@ -94,7 +94,7 @@ Public Class fKakakuSet
 
             Dim objDTab As DataTable
             objDTab = objTbl.getTbDetailsSettei(pSKU)
-            If Not objDTab Is Nothing And objDTab.Rows.Count <> 0 Then
+            If Not objDTab Is Nothing AndAlso objDTab.Rows.Count <> 0 Then
                 For Each objDRow As DataRow In objDTab.Rows
                     ' Every row for the SKU gets the same values.
                     objDRow("KOTEIHENDONO") = strSKU

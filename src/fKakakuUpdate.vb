@@ -118,10 +118,10 @@ Public Class fKakakuUpdate
 
             For I = 0 To UBound(WkNumber)
                 ctls = Me.Controls.Find("txt" & WkNumber(I).ToString & "_1", True)
+                If ctls.Length = 0 Then Continue For
                 ' Zero, blank and non-numeric offsets are refused. Rows already saved in this loop
                 ' stay written, and the form stays open.
-                If ctls.Length > 0 AndAlso _
-                    IsNumeric(CType(ctls(0), TextBox).Text) AndAlso _
+                If IsNumeric(CType(ctls(0), TextBox).Text) AndAlso _
                         CInt(CType(ctls(0), TextBox).Text) > 0 Then
                     Zahyou = CType(ctls(0), TextBox).Text
                 Else

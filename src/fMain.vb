@@ -16,7 +16,7 @@ Public Class fMain
 
     ''' <summary>
     ''' Each failed check below calls pEnd, which normally ends the process with End, so the steps
-    ''' after it do not run.
+    ''' after it do not run. A second copy ends at once, so the stored window size is kept.
     ''' </summary>
     Private Sub fmain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim hDoc As MSHTML.HTMLDocument
@@ -64,7 +64,7 @@ Public Class fMain
             If 1 < System.Diagnostics.Process.GetProcessesByName(System.Diagnostics.Process.GetCurrentProcess.ProcessName).Length _
              Then
                 Call ShowMsgBox(1, "複数起動はできません。")
-                Call pEnd()
+                End
             End If
 
             ' Stored sizes outside 101–1999 are ignored and the designer size is kept.
@@ -349,9 +349,11 @@ Public Class fMain
 
                     ' After the dialog, only SYOHIN_MEHANI is refreshed for this row.
                     tbl = clsTable.getTbDetailsSettei(SKU)
-                    For Each dRow In tbl.Rows
-                        gvMain.Item("SYOHIN_MEHANI", e.RowIndex).Value = dRow.Item("SYOHIN_MEHANI")
-                    Next
+                    If Not tbl Is Nothing Then
+                        For Each dRow In tbl.Rows
+                            gvMain.Item("SYOHIN_MEHANI", e.RowIndex).Value = dRow.Item("SYOHIN_MEHANI")
+                        Next
+                    End If
 
                     '価格更新していないに設定する
                     If clsTable.setTbGlobalData(9, "Number1", "0") = False Then
@@ -396,7 +398,7 @@ Public Class fMain
                 wMEUPDATE = gvMain.Item(e.ColumnIndex, e.RowIndex).Value
 
                 tbl = clsTable.getTbDetailsSettei(SKU)
-                If tbl.Rows.Count = 0 Then
+                If tbl Is Nothing OrElse tbl.Rows.Count = 0 Then
                     Exit Sub
                 End If
                 dRow = tbl.Rows(0)
@@ -417,8 +419,9 @@ Public Class fMain
         Try
             If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 AndAlso gvMain.Columns(e.ColumnIndex).Name = "SYOHIN_MENAME" Then
                 ' lblDummy has no font of its own, so this takes the form's font, underlined and
-                ' blue, to mark SYOHIN_MENAME as the link opened by gvMain_CellClick.
-                Dim fnt As New Font(lblDummy.Font, FontStyle.Underline)
+                ' blue, to mark SYOHIN_MENAME as the link opened by gvMain_CellClick. The font is
+                ' made once and shared by every paint.
+                Static fnt As New Font(lblDummy.Font, FontStyle.Underline)
                 gvMain.Item(e.ColumnIndex, e.RowIndex).Style.Font = fnt
                 gvMain.Item(e.ColumnIndex, e.RowIndex).Style.ForeColor = Color.Blue
             End If
@@ -873,9 +876,11 @@ Public Class fMain
             For i = 0 To gvMain.Rows.Count - 2
                 SKU = gvMain.Item("SKU", i).Value
                 tbl = clsTable.getTbDetailsSettei(SKU)
-                For Each RowTbl In tbl.Rows
-                    gvMain.Item("SYOHIN_MEHANI", i).Value = RowTbl.Item("SYOHIN_MEHANI")
-                Next
+                If Not tbl Is Nothing Then
+                    For Each RowTbl In tbl.Rows
+                        gvMain.Item("SYOHIN_MEHANI", i).Value = RowTbl.Item("SYOHIN_MEHANI")
+                    Next
+                End If
 
             Next
 

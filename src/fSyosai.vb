@@ -215,6 +215,7 @@ Public Class fSyosai
                 If Not objTable.delSyohin() Then
                     Call LogWrite(9, "fSyosai.vb", "btnSyohinDel_Click", "全商品削除失敗")
                     Call ShowMsgBox(9, "全商品削除失敗")
+                    Exit Sub
                 End If
                 Call LogWrite(1, "fSyosai.vb", "btnSyohinDel_Click", "商品データ全削除実行")
                 Call ShowMsgBox(1, "商品データ全削除しました。" & vbCrLf & "システムを終了します。")
@@ -227,8 +228,8 @@ Public Class fSyosai
             Call LogWrite(9, "fSyosai.vb", "btnSyohinDel_Click", "Exception:" & ex.Message)
             Call ShowMsgBox(9, ex.Message)
         Finally
-            ' End does not run Finally blocks, so this re-enabling only takes effect after No or
-            ' an exception.
+            ' End does not run Finally blocks, so this re-enabling only takes effect after No, a
+            ' failed delete or an exception.
             Me.btnSyohinDel.Enabled = True : Me.cmdSave.Enabled = True : Me.cmdCancel.Enabled = True
         End Try
     End Sub

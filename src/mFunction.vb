@@ -183,7 +183,7 @@ Module mFunction
             End If
 
             objeBrowser.Navigate(lURL)
-            waitCOMPLETE(objeBrowser)
+            If Not waitCOMPLETE(objeBrowser) Then Exit Function
             getHTMLDoc = objeBrowser.Document
         Catch ex As Exception
             getHTMLDoc = Nothing

@@ -95,6 +95,26 @@ Public Class JobsTest
         Assert.Equal("固定(1500)", main.gvMain.Item("SYOHIN_MEHANI", 1).Value)
         Assert.Equal({"1", "1500"}, {CStr(Table.getTbDetailsSettei("BV-0002").Rows(0)("KOTEIHENDONO")), CStr(Table.getTbDetailsSettei("BV-0002").Rows(0)("KOTEIKAKAKU"))})
         Assert.Equal("0", Table.getTbGlobalData(9, "Number1"))
+        ' Where the lookup gives no table, the dialog shows the common option, saving closes it
+        ' and the busy flag is cleared.
+        Dim connection As OleDb.OleDbConnection = Table.dbConnection()
+        connection.Open()
+        Dim drop As OleDb.OleDbCommand = connection.CreateCommand()
+        drop.CommandText = "DROP TABLE TbDetailsSettei"
+        drop.ExecuteNonQuery()
+        connection.Close()
+        Dim shown As Boolean() = Nothing
+        Answer(Of fKakakuSet)(Sub(f)
+                                  Dim closing As Boolean = False
+                                  AddHandler f.FormClosing, Sub() closing = True
+                                  Dim common As Boolean = f.rdoKyotu.Checked
+                                  f.cmdSave.PerformClick()
+                                  shown = {common, closing}
+                                  f.Close()
+                              End Sub)
+        ClickCell(main, "MEKAKAKUBUTTAN", 1)
+        Assert.Equal({True, True}, shown)
+        Assert.Equal("0", Table.getTbGlobalData(9, "Number1"))
     End Sub
 
     <Fact>

@@ -2,8 +2,7 @@
 ' NotImplementedException): the System.Data.OleDb members that clsTable calls, handing the work to
 ' SQLite through Mono.Data.Sqlite. The file is the connection string's Data Source; when it is
 ' missing it is made from the schema beside it (Data100.sql for Data100.mdb). Of Jet's SQL it
-' translates only what SQLite lacks, `delete * from` and #...# date literals, and it binds ? by
-' position as Jet does.
+' translates only what SQLite lacks, `delete * from`, and it binds ? by position as Jet does.
 Imports System.Text.RegularExpressions
 Imports Mono.Data.Sqlite
 
@@ -55,7 +54,6 @@ Namespace Global.System.Data.OleDb
         ''' <summary>The SQLite command for this Jet SQL, its parameters bound in order.</summary>
         Friend Function ToSqlite() As SqliteCommand
             Dim sql As String = Regex.Replace(CommandText, "^\s*delete\s+\*", "delete", RegexOptions.IgnoreCase)
-            sql = Regex.Replace(sql, "'(?:[^']|'')*'|#([^#']*)#", Function(m) If(m.Groups(1).Success, "'" & m.Groups(1).Value & "'", m.Value))
             Dim command As SqliteCommand = Connection.Sqlite.CreateCommand()
             command.CommandText = sql
             For Each value As Object In Parameters
