@@ -12,7 +12,7 @@ Public Class fMain
     ''' Set by the cancel button and read between items in globalDataSet. It is cleared when seen
     ''' and at the start of each product list fetch.
     ''' </summary>
-    Dim CalcelFlg As Boolean    '価格改定キャンセルフラグ
+    Dim CancelFlg As Boolean    '価格改定キャンセルフラグ
 
     ''' <summary>
     ''' Each failed check below calls pEnd, which normally ends the process with End, so the steps
@@ -58,7 +58,7 @@ Public Class fMain
 
             ret = clsTable.getTbGlobalData(8, "Number1") '価格改定自動実行フラグを取得(0:自動実行しない 1:自動実行)
             'キャンセルフラグ初期化
-            CalcelFlg = "False"
+            CancelFlg = False
 
             '多重起動ではないとき起動
             If 1 < System.Diagnostics.Process.GetProcessesByName(System.Diagnostics.Process.GetCurrentProcess.ProcessName).Length _
@@ -220,7 +220,7 @@ Public Class fMain
             End If
             ' The current item finishes first, so this message appears before the run actually
             ' stops.
-            CalcelFlg = "True"
+            CancelFlg = True
             Call ShowMsgBox(1, "価格更新をキャンセルしました")
         Catch ex As Exception
             Call LogWrite(9, "fmain.vb", "cmdCancel_Click", "Exception:" + ex.Message)
@@ -620,8 +620,8 @@ Public Class fMain
             For i = 0 To tbl.Rows.Count - 1
                 ' Cancel is seen only at the start of each item, so the item in progress finishes
                 ' first. A cancelled run still reaches viewGrMain and returns True.
-                If CalcelFlg = "True" Then
-                    CalcelFlg = "False"
+                If CancelFlg = True Then
+                    CancelFlg = False
                     Exit For
                 End If
                 lblStatus.Text = "商品処理中(" + CStr(i + 1) + "/" + CStr(tbl.Rows.Count) + ")"
@@ -709,7 +709,7 @@ Public Class fMain
             tbl = New DataTable
             ' The cancel flag is cleared here, so a cancel requested before the product list
             ' arrives is dropped.
-            CalcelFlg = "False"
+            CancelFlg = False
             ' Up to five attempts. After each missing or empty result it logs in again and waits i
             ' × 2 s (2, 4, 6, 8, 10 s, up to 30 s in all) with the UI blocked. A failed login
             ' returns Nothing at once. An empty table from the last attempt is returned as is, and
