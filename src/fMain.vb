@@ -22,17 +22,12 @@ Public Class fMain
         Dim hDoc As MSHTML.HTMLDocument
         Dim clsTable As clsTable
         Dim tbl As DataTable
-        Dim i As Integer
         Dim iW As Integer
         Dim iH As Integer
         Dim wk As DateTime
         Dim wNext As DateTime
         Dim ret As Integer
-        Dim sVer As Integer
         Dim sKey As String
-        Dim dRow As System.Data.DataRow
-
-        Dim x, y As Integer
         Try
             clsTable = New clsTable
             tbl = New DataTable
@@ -41,8 +36,6 @@ Public Class fMain
             ret = 0
             sKey = ""
 
-            sVer = 0    'ビルド番号（０は製品）
-            'ローカルバージョン
             iW = 0
             iH = 0
 
@@ -529,12 +522,9 @@ Public Class fMain
         Dim RANKING_GET_DAY As Integer  'ランキング取得フラグ
         Dim sRANKING_GET_DAY As String  'ランキング取得日付
         Dim dRow As System.Data.DataRow
-        Dim wk, wk2 As System.Data.DataRow
-        Dim SYOHIN_MENO As Integer  '商品項目NO
         Dim MEUPDATE As String  '更新チェック
         Dim SYOHIN_RANKING As String    '商品ランキング
         Dim i As Integer
-        Dim wSYOHIN_DEL_FLG As String
 
         Try
             clsTable = New clsTable
@@ -664,7 +654,7 @@ Public Class fMain
 
                 ' Only the exact text "True" enables the price edit. One failed edit stops all
                 ' remaining items.
-                If MEUPDATE = CStr("True") Then
+                If MEUPDATE = "True" Then
                     '商品価格更新
                     ret = AmazonEdit(objeBrowser, SKU)
                     If ret = False Then
@@ -1001,7 +991,6 @@ Public Class fMain
 
         Try
             Dim clsTable As clsTable
-            Dim tbl As DataTable        '結果テーブル
             Dim lDT As DateTime     '次回実行時間
 
             Dim iChk As Integer     '自動更新チェック
