@@ -62,7 +62,7 @@ Public Class clsTable
         Try
 
             getTbGlobalData = ""
-            Dim OleDbc As New System.Data.OleDb.OleDbCommand
+            Dim OleDbc As System.Data.OleDb.OleDbCommand
             '
             dbConn = dbConnection()
             dbConn.Open()
@@ -113,8 +113,8 @@ Public Class clsTable
         Try
 
             setTbGlobalData = False
-            Dim OleDbc_select As New System.Data.OleDb.OleDbCommand
-            Dim OleDbc_insupd As New System.Data.OleDb.OleDbCommand
+            Dim OleDbc_select As System.Data.OleDb.OleDbCommand
+            Dim OleDbc_insupd As System.Data.OleDb.OleDbCommand
             '
             dbConn = dbConnection()
             dbConn.Open()
@@ -237,8 +237,8 @@ Public Class clsTable
 
         Try
 
-            Dim OleDbc_select As New System.Data.OleDb.OleDbCommand
-            Dim OleDbc_insupd As New System.Data.OleDb.OleDbCommand
+            Dim OleDbc_select As System.Data.OleDb.OleDbCommand
+            Dim OleDbc_insupd As System.Data.OleDb.OleDbCommand
             Dim sSKU As String
 
             setSyohin = False
@@ -436,7 +436,7 @@ Public Class clsTable
     Function delSyohin() As Boolean
         Dim dbConn As System.Data.OleDb.OleDbConnection = Nothing
         Try
-            Dim oleDbWk As New System.Data.OleDb.OleDbCommand
+            Dim oleDbWk As System.Data.OleDb.OleDbCommand
             delSyohin = False
             dbConn = dbConnection()
             dbConn.Open()
@@ -471,8 +471,8 @@ Public Class clsTable
         Try
 
             setTbLog = False
-            Dim OleDbc_select As New System.Data.OleDb.OleDbCommand
-            Dim OleDbc_insert As New System.Data.OleDb.OleDbCommand
+            Dim OleDbc_select As System.Data.OleDb.OleDbCommand
+            Dim OleDbc_insert As System.Data.OleDb.OleDbCommand
             Dim SysDate As DateTime = Date.Now
             Dim iMaxKeyID As Integer
 
@@ -586,7 +586,7 @@ Public Class clsTable
         Dim dbConn As System.Data.OleDb.OleDbConnection = Nothing
         Try
             delTbLog = False
-            Dim oleDbWk As New System.Data.OleDb.OleDbCommand
+            Dim oleDbWk As System.Data.OleDb.OleDbCommand
             Dim SysDate As DateTime = Date.Now
 
             ' Rows with CDate at or before now minus 180 days are deleted, so roughly the last 180

@@ -30,7 +30,6 @@ Public Class fMain
         Dim sKey As String
         Try
             clsTable = New clsTable
-            tbl = New DataTable
             wk = DateTime.Now
             wNext = DateTime.Now
             ret = 0
@@ -379,11 +378,8 @@ Public Class fMain
 
         Try
             clsTable = New clsTable
-            tbl = New DataTable
             SKU = ""
             wMEUPDATE = "True"
-
-            tbl = Nothing
 
             'MUPDATEチェックボックスがクリックされたか？
             If e.RowIndex >= 0 AndAlso gvMain.Columns(e.ColumnIndex).Name = "MEUPDATE" AndAlso gvMain.Rows.Count - 2 >= e.RowIndex AndAlso Not IsDBNull(gvMain.Item("SKU", e.RowIndex).Value) Then
@@ -432,14 +428,12 @@ Public Class fMain
     Private Sub TimerGo_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerGo.Tick
         Try
             Dim clsTable As clsTable
-            Dim tbl As DataTable
             Dim wk As DateTime
             Dim ret As Integer
             Dim wBaita As String
             Dim wLicence As String 'ライセンス承認へスキー
             Try
                 clsTable = New clsTable
-                tbl = New DataTable
                 wBaita = "0"       'value=0は価格改定中ではない
                 wk = DateTime.Now
                 wLicence = ""
@@ -528,7 +522,6 @@ Public Class fMain
 
         Try
             clsTable = New clsTable
-            tbl = New DataTable
             SKU = ""
             MEUPDATE = "False"
             SYOHIN_RANKING = ""

@@ -206,7 +206,7 @@ Module mFunction
         Try
             waitCOMPLETE = False
             'ブラウザが閲覧可能となるまで待機
-            Dim timeA As New Date()
+            Dim timeA As Date
             Dim suTime As TimeSpan
             suTime = New TimeSpan(0, 2, 0) '2分の時間加算
             timeA = Date.Now
@@ -370,7 +370,7 @@ Module mFunction
             Dim intNo As Integer = 1
             Dim blGet As Boolean = False
             Dim lTbDetailsSettei As New clsTable
-            Dim dtTbDetailsSettei As New DataTable
+            Dim dtTbDetailsSettei As DataTable
             Dim strSKU As String = ""
             Dim blFirst As Boolean = True
             Dim drB As DataRow = Nothing
@@ -570,7 +570,7 @@ Module mFunction
             getDetailsRanking = Nothing
             Dim web As HTMLDocument 'Amazon商品ページ
             Dim lTbDetailsSettei As New clsTable
-            Dim dtTbDetailsSettei As New DataTable
+            Dim dtTbDetailsSettei As DataTable
             Dim drB As DataRow
 
             Dim strSYOHIN_MEASIN As String
@@ -641,7 +641,7 @@ Module mFunction
             getDetails = Nothing
             Dim web As HTMLDocument 'Amazon商品ページ
             Dim lTbDetailsSettei As New clsTable
-            Dim dtTbDetailsSettei As New DataTable
+            Dim dtTbDetailsSettei As DataTable
 
             Dim intT As Integer = 0
             Dim strTenpoName As String = ""
