@@ -202,11 +202,11 @@ Public Class fMain
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         Try
             Dim clsTable As clsTable
-            Dim dBaitaGLOBALTBL As Integer  '倍増中テーブル
+            Dim wHaita As Integer  '排他フラグ
             clsTable = New clsTable
 
-            dBaitaGLOBALTBL = clsTable.getTbGlobalData(9, "Number1")
-            If dBaitaGLOBALTBL = "0" Then '倍増処理中でない
+            wHaita = clsTable.getTbGlobalData(9, "Number1")
+            If wHaita = "0" Then '価格更新中でない
                 Call ShowMsgBox(1, "価格更新中でないのでキャンセルできません。")
                 Exit Sub
             End If
@@ -310,7 +310,7 @@ Public Class fMain
     Private Sub gvMain_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gvMain.CellClick
         Try
             Dim clsTable As clsTable
-            Dim SYOHIN_MESYOHIN As String
+            Dim SYOHIN_MEASIN As String
             Dim tbl As DataTable
             Dim SKU As String
             Dim dRow As System.Data.DataRow
@@ -320,7 +320,7 @@ Public Class fMain
             'インターネットサイトを開くボタンか？
             If e.RowIndex >= 0 AndAlso gvMain.Item("SKU", e.RowIndex).Value IsNot Nothing AndAlso gvMain.Rows.Count - 2 >= e.RowIndex AndAlso e.ColumnIndex >= 0 AndAlso Not IsDBNull(gvMain.Item("SKU", e.RowIndex).Value) Then
                 SKU = Trim(gvMain.Item("SKU", e.RowIndex).Value)
-                SYOHIN_MESYOHIN = Trim(gvMain.Item("SYOHIN_MEASIN", e.RowIndex).Value)
+                SYOHIN_MEASIN = Trim(gvMain.Item("SYOHIN_MEASIN", e.RowIndex).Value)
 
                 '価格更新ボタンがクリックされたか？
                 If gvMain.Columns(e.ColumnIndex).Name = "MEKAKAKUBUTTAN" Then
@@ -356,7 +356,7 @@ Public Class fMain
 
                 'インターネットサイトを開くボタンがクリックされたか？
                 If gvMain.Columns(e.ColumnIndex).Name = "SYOHIN_MENAME" Then
-                    If Not showIE("http://www.amazon.co.jp/gp/offer-listing/" + SYOHIN_MESYOHIN) Then
+                    If Not showIE("http://www.amazon.co.jp/gp/offer-listing/" + SYOHIN_MEASIN) Then
                         Call ShowMsgBox(9, "表示失敗")
                     End If
                 End If
@@ -369,7 +369,7 @@ Public Class fMain
     End Sub
 
 
-    Private Sub DataGridView1_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gvMain.CellValueChanged
+    Private Sub gvMain_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gvMain.CellValueChanged
         Dim clsTable As clsTable
         Dim tbl As DataTable
         Dim dRow As System.Data.DataRow
@@ -393,18 +393,18 @@ Public Class fMain
                 dRow = tbl.Rows(0)
                 dRow.Item("MEUPDATE") = wMEUPDATE
                 If clsTable.setSyohin(dRow) = False Then
-                    Call LogWrite(9, "fmain.vb", "DataGridView1_CellValueChanged", "データ保存失敗")
+                    Call LogWrite(9, "fmain.vb", "gvMain_CellValueChanged", "データ保存失敗")
                     Call ShowMsgBox(9, "データ保存失敗")
                     Exit Sub
                 End If
             End If
         Catch ex As Exception
-            Call LogWrite(9, "fmain.vb", "DataGridView1_CellValueChanged", "Exception:" + ex.Message)
+            Call LogWrite(9, "fmain.vb", "gvMain_CellValueChanged", "Exception:" + ex.Message)
             Call ShowMsgBox(9, ex.Message)
         End Try
     End Sub
 
-    Private Sub DataGridView1_CellPainting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs) Handles gvMain.CellPainting
+    Private Sub gvMain_CellPainting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs) Handles gvMain.CellPainting
         Try
             If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 AndAlso gvMain.Columns(e.ColumnIndex).Name = "SYOHIN_MENAME" Then
                 ' lblDummy has no font of its own, so this takes the form's font, underlined and
@@ -415,7 +415,7 @@ Public Class fMain
                 gvMain.Item(e.ColumnIndex, e.RowIndex).Style.ForeColor = Color.Blue
             End If
         Catch ex As Exception
-            Call LogWrite(9, "fmain.vb", "DataGridView1_CellPainting", "Exception:" + ex.Message)
+            Call LogWrite(9, "fmain.vb", "gvMain_CellPainting", "Exception:" + ex.Message)
             Call ShowMsgBox(9, ex.Message)
         End Try
     End Sub
@@ -430,11 +430,11 @@ Public Class fMain
             Dim clsTable As clsTable
             Dim wk As DateTime
             Dim ret As Integer
-            Dim wBaita As String
+            Dim wHaita As String
             Dim wLicence As String 'ライセンス承認へスキー
             Try
                 clsTable = New clsTable
-                wBaita = "0"       'value=0は価格改定中ではない
+                wHaita = "0"       'value=0は価格改定中ではない
                 wk = DateTime.Now
                 wLicence = ""
 
@@ -455,8 +455,8 @@ Public Class fMain
                         'タイマー開始時刻になっていないため、何もしない
                         Exit Sub
                     End If
-                    wBaita = clsTable.getTbGlobalData(9, "Number1")
-                    If wBaita = "1" Then '価格更新中
+                    wHaita = clsTable.getTbGlobalData(9, "Number1")
+                    If wHaita = "1" Then '価格更新中
                         Exit Sub
                     End If
                     '自動価格更新(価格更新開始ログを書き込む)
