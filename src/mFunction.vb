@@ -659,9 +659,9 @@ Module mFunction
             Dim blTenpoNameMeget As Boolean = False
 
             Dim lngFind As Long = 0
-            Dim strSelerID As String = ""
+            Dim strMeTenpoName As String = ""
 
-            strSelerID = lTbDetailsSettei.getTbGlobalData(3, "Text1")
+            strMeTenpoName = lTbDetailsSettei.getTbGlobalData(3, "Text1")
 
             dtTbDetailsSettei = lTbDetailsSettei.getTbDetailsSettei(lSKU)
 
@@ -779,7 +779,7 @@ Module mFunction
                             End If
                         End If
                         If intTenpoNamEType = 1 Then intTenpoNamEType = 2
-                        If strTenpoName = strSelerID AndAlso blTenpoNameMeget = False Then
+                        If strTenpoName = strMeTenpoName AndAlso blTenpoNameMeget = False Then
                             blTenpoNameMeget = True
                             If intSYOHIN_MEKAKAKU <> 0 Then
                                 drB("SYOHIN_MEKAKAKU") = intSYOHIN_MEKAKAKU
@@ -1043,8 +1043,8 @@ Module mFunction
             Dim lTbGlobalData As New clsTable
             Dim intI As Integer
             Dim intT As Integer
-            Dim strSeraID As String = ""
-            strSeraID = lTbGlobalData.getTbGlobalData(3, "Text1")
+            Dim strMeTenpoName As String = ""
+            strMeTenpoName = lTbGlobalData.getTbGlobalData(3, "Text1")
 
             lgvMain.EnableHeadersVisualStyles = False
 
@@ -1053,7 +1053,7 @@ Module mFunction
 
                 For intT = 0 To lgvMain.Rows.Count - 1
 
-                    If Not (System.DBNull.Value.Equals(lgvMain.Item(intI, intT).Value) OrElse String.IsNullOrEmpty(lgvMain.Item(intI, intT).Value)) AndAlso InStr(lgvMain.Columns(intI).HeaderText, "店舗名") > 0 AndAlso lgvMain.Item(intI, intT).Value.ToString() = strSeraID Then
+                    If Not (System.DBNull.Value.Equals(lgvMain.Item(intI, intT).Value) OrElse String.IsNullOrEmpty(lgvMain.Item(intI, intT).Value)) AndAlso InStr(lgvMain.Columns(intI).HeaderText, "店舗名") > 0 AndAlso lgvMain.Item(intI, intT).Value.ToString() = strMeTenpoName Then
                         lgvMain.Item(intI, intT).Style.BackColor = Color.Pink
                         lgvMain.Item(intI - 1, intT).Style.BackColor = Color.Pink
                         lgvMain.Item(intI - 2, intT).Style.BackColor = Color.Pink
@@ -1084,8 +1084,8 @@ Module mFunction
             Dim collBUTTON As IHTMLElementCollection
             Dim objBUTTON As IHTMLElement
             Dim strName As String
-            Dim intKakaku1low As Integer = 9999999
-            Dim intHendoLow As Integer = 9999999
+            Dim intCommonLowPrice As Integer = 9999999
+            Dim intCommonHighPrice As Integer = 9999999
 
             Dim intKakaku1 As Integer = 9999999
             Dim intKakaku2 As Integer = 9999999
@@ -1093,7 +1093,7 @@ Module mFunction
             Dim intKakaku4 As Integer = 9999999
             Dim intKakaku5 As Integer = 9999999
 
-            Dim intKakaku11 As Integer = 9999999
+            Dim intKaiteiKakaku As Integer = 9999999
 
             Dim intSoryo1 As Integer = 9999999
             Dim intSoryo2 As Integer = 9999999
@@ -1101,21 +1101,21 @@ Module mFunction
             Dim intSoryo4 As Integer = 9999999
             Dim intSoryo5 As Integer = 9999999
 
-            Dim intMeHanaBikaKn As Integer = 0
-            Dim intMeSoryoBikaKn As Integer = 9999999
-            Dim strSYOHIN_MECON_Before As String = ""
+            Dim intSYOHIN_MESORYO As Integer = 0
+            Dim intSYOHIN_SORYO As Integer = 9999999
+            Dim strSYOHIN_MECONDITION As String = ""
 
             Dim strTenpoName As String = ""
-            Dim strTenpoName_1 As String = ""
+            Dim strMeTenpoName As String = ""
 
-            Dim strSYOHIN_MECONDITION_1 As String
+            Dim strSYOHIN_CONDITION As String
 
-            Dim intKaKaKUV As Integer = 9999999
+            Dim intSYOHIN_KAKAKU As Integer = 9999999
 
             Dim dtTbDetailsSettei As DataTable
             Dim strSKU As String
             Dim strASIN As String
-            Dim strName1 As String
+            Dim strSYOHIN_MENAME As String
             Dim intKoteiHendoNo As Integer = 0
             Dim intKoteiKakakuA As Integer = 9999999
             Dim intHendoLowA As Integer = 9999999
@@ -1125,24 +1125,24 @@ Module mFunction
             Dim drB1 As DataRow
 
             Dim intT18 As Integer = CInt(lTbGlobalData.getTbGlobalData(18, "Number1"))
-            strTenpoName_1 = lTbGlobalData.getTbGlobalData(3, "Text1")
+            strMeTenpoName = lTbGlobalData.getTbGlobalData(3, "Text1")
 
             dtTbDetailsSettei = lTbDetailsSettei.getTbDetailsSettei(lSKU)
 
-            intKakaku1low = CInt(lTbGlobalData.getTbGlobalData(5, "Number1"))
-            intHendoLow = CInt(lTbGlobalData.getTbGlobalData(6, "Number1"))
+            intCommonLowPrice = CInt(lTbGlobalData.getTbGlobalData(5, "Number1"))
+            intCommonHighPrice = CInt(lTbGlobalData.getTbGlobalData(6, "Number1"))
             For Each drB1 In dtTbDetailsSettei.Rows
                 strSKU = drB1("SKU").ToString
                 strASIN = drB1("SYOHIN_MEASIN").ToString
-                strName1 = drB1("SYOHIN_MENAME").ToString
+                strSYOHIN_MENAME = drB1("SYOHIN_MENAME").ToString
 
                 intKoteiHendoNo = CInt(drB1("KoteiHendoNo").ToString())
                 intKoteiKakakuA = CInt(drB1("KoteiKakaku"))
                 intHendoLowA = CInt(drB1("HendoLow"))
                 intHendoHighA = CInt(drB1("HendoHigh"))
                 intSYOHIN_MEKAKAKU = CInt(drB1("SYOHIN_MEKAKAKU"))
-                intMeHanaBikaKn = CInt(drB1("SYOHIN_MESORYO"))
-                strSYOHIN_MECON_Before = drB1("SYOHIN_MECONDITION").ToString()
+                intSYOHIN_MESORYO = CInt(drB1("SYOHIN_MESORYO"))
+                strSYOHIN_MECONDITION = drB1("SYOHIN_MECONDITION").ToString()
 
                 If intSYOHIN_MEKAKAKU = 0 Then
                     AmazonEdit = True
@@ -1150,50 +1150,50 @@ Module mFunction
                 End If
 
                 For intI2 As Integer = 1 To 15
-                    intKaKaKUV = CInt(drB1("SYOHIN_KAKAKU" & intI2))
-                    intMeSoryoBikaKn = CInt(drB1("SYOHIN_SORYO" & intI2))
+                    intSYOHIN_KAKAKU = CInt(drB1("SYOHIN_KAKAKU" & intI2))
+                    intSYOHIN_SORYO = CInt(drB1("SYOHIN_SORYO" & intI2))
                     strTenpoName = CStr(drB1("SYOHIN_KAKAKU_TENPONAM" & intI2))
 
-                    If strTenpoName_1 <> strTenpoName Then
+                    If strMeTenpoName <> strTenpoName Then
 
 
-                        strSYOHIN_MECONDITION_1 = drB1("SYOHIN_CONDITION" & intI2).ToString
+                        strSYOHIN_CONDITION = drB1("SYOHIN_CONDITION" & intI2).ToString
 
-                        Select Case (strSYOHIN_MECONDITION_1)
+                        Select Case (strSYOHIN_CONDITION)
 
                                 '価格 + 送料
                             Case "可"
 
-                                If CInt(intKakaku1 + intSoryo1) > CInt(intKaKaKUV + intMeSoryoBikaKn) Then
-                                    intKakaku1 = CInt(intKaKaKUV)
-                                    intSoryo1 = CInt(intMeSoryoBikaKn)
+                                If intKakaku1 + intSoryo1 > intSYOHIN_KAKAKU + intSYOHIN_SORYO Then
+                                    intKakaku1 = intSYOHIN_KAKAKU
+                                    intSoryo1 = intSYOHIN_SORYO
                                 End If
                             Case "良い"
-                                If CInt(intKakaku2 + intSoryo2) > CInt(intKaKaKUV + intMeSoryoBikaKn) Then
-                                    intKakaku2 = CInt(intKaKaKUV)
-                                    intSoryo2 = CInt(intMeSoryoBikaKn)
+                                If intKakaku2 + intSoryo2 > intSYOHIN_KAKAKU + intSYOHIN_SORYO Then
+                                    intKakaku2 = intSYOHIN_KAKAKU
+                                    intSoryo2 = intSYOHIN_SORYO
                                 End If
                             Case "非常に良い"
-                                If CInt(intKakaku3 + intSoryo3) > CInt(intKaKaKUV + intMeSoryoBikaKn) Then
-                                    intKakaku3 = CInt(intKaKaKUV)
-                                    intSoryo3 = CInt(intMeSoryoBikaKn)
+                                If intKakaku3 + intSoryo3 > intSYOHIN_KAKAKU + intSYOHIN_SORYO Then
+                                    intKakaku3 = intSYOHIN_KAKAKU
+                                    intSoryo3 = intSYOHIN_SORYO
                                 End If
                             Case "ほぼ新品"
-                                If CInt(intKakaku4 + intSoryo4) > CInt(intKaKaKUV + intMeSoryoBikaKn) Then
-                                    intKakaku4 = CInt(intKaKaKUV)
-                                    intSoryo4 = CInt(intMeSoryoBikaKn)
+                                If intKakaku4 + intSoryo4 > intSYOHIN_KAKAKU + intSYOHIN_SORYO Then
+                                    intKakaku4 = intSYOHIN_KAKAKU
+                                    intSoryo4 = intSYOHIN_SORYO
                                 End If
                             Case "新品"
-                                If CInt(intKakaku5 + intSoryo5) > CInt(intKaKaKUV + intMeSoryoBikaKn) Then
-                                    intKakaku5 = CInt(intKaKaKUV)
-                                    intSoryo5 = CInt(intMeSoryoBikaKn)
+                                If intKakaku5 + intSoryo5 > intSYOHIN_KAKAKU + intSYOHIN_SORYO Then
+                                    intKakaku5 = intSYOHIN_KAKAKU
+                                    intSoryo5 = intSYOHIN_SORYO
                                 End If
 
                         End Select
                     End If
                 Next
 
-                Select Case (strSYOHIN_MECON_Before)
+                Select Case (strSYOHIN_MECONDITION)
                     Case "可"
                         intKakaku1 = KakaKuAdd(100, intKakaku1)
                         intKakaku2 = KakaKuAdd(101, intKakaku2)
@@ -1250,34 +1250,34 @@ Module mFunction
                 End Select
 
 
-                intKakaku11 = CInt(getMin(intKakaku1 + intSoryo1, _
+                intKaiteiKakaku = CInt(getMin(intKakaku1 + intSoryo1, _
                     intKakaku2 + intSoryo2, _
                     intKakaku3 + intSoryo3, _
                     intKakaku4 + intSoryo4, _
                     intKakaku5 + intSoryo5))
 
-                intKakaku11 = intKakaku11 - intMeHanaBikaKn
+                intKaiteiKakaku = intKaiteiKakaku - intSYOHIN_MESORYO
 
                 Select Case intKoteiHendoNo
 
                     Case 1
-                        intKakaku11 = intKoteiKakakuA
+                        intKaiteiKakaku = intKoteiKakakuA
 
                     Case 2
-                        If intHendoLowA > intKakaku11 Then intKakaku11 = intHendoLowA
-                        If intHendoHighA < intKakaku11 Then intKakaku11 = intHendoHighA
+                        If intHendoLowA > intKaiteiKakaku Then intKaiteiKakaku = intHendoLowA
+                        If intHendoHighA < intKaiteiKakaku Then intKaiteiKakaku = intHendoHighA
                     Case 9
-                        If intKakaku1low > intKakaku11 Then intKakaku11 = intKakaku1low
-                        If intHendoLow < intKakaku11 Then intKakaku11 = intHendoLow
+                        If intCommonLowPrice > intKaiteiKakaku Then intKaiteiKakaku = intCommonLowPrice
+                        If intCommonHighPrice < intKaiteiKakaku Then intKaiteiKakaku = intCommonHighPrice
                     Case Else
                         AmazonEdit = True
                         Exit Function
                 End Select
-                If intKakaku11 < 1 OrElse intSYOHIN_MEKAKAKU = intKakaku11 Then
+                If intKaiteiKakaku < 1 OrElse intSYOHIN_MEKAKAKU = intKaiteiKakaku Then
                     AmazonEdit = True
                     Exit Function
                 End If
-                Call lTbDetailsSettei.setTbLog("価格変更:" & intSYOHIN_MEKAKAKU & "円→" & intKakaku11 & "円(" & lSKU & ":" & strName1 & ")")
+                Call lTbDetailsSettei.setTbLog("価格変更:" & intSYOHIN_MEKAKAKU & "円→" & intKaiteiKakaku & "円(" & lSKU & ":" & strSYOHIN_MENAME & ")")
 
                 Dim strEditURL As String
                 strEditURL = "sku=" & strSKU & "&asin=" & Trim(strASIN)
@@ -1288,7 +1288,7 @@ Module mFunction
                     If Not objBUTTON.getAttribute("name", 0) Is Nothing Then
                         strName = objBUTTON.getAttribute("name", 0).ToString()
                         If strName = "our_price" Then
-                            objBUTTON.setAttribute("value", intKakaku11, 1)
+                            objBUTTON.setAttribute("value", intKaiteiKakaku, 1)
                             Exit For
                         End If
                     End If
@@ -1328,18 +1328,18 @@ Module mFunction
             KakaKuAdd = -1
 
             Dim clsT As New clsTable
-            Dim llow As Integer
-            Dim strLowType As String
+            Dim intOffset As Integer
+            Dim strOffsetType As String
             Dim lKekka As Long
 
             If llow1 = 9999999 Then KakaKuAdd = 9999999 : Exit Function
 
-            llow = CInt(clsT.getTbGlobalData(lKeyID, "Number1"))
-            strLowType = clsT.getTbGlobalData(lKeyID, "Text1")
-            If strLowType = "0" Then
-                lKekka = llow1 + llow
+            intOffset = CInt(clsT.getTbGlobalData(lKeyID, "Number1"))
+            strOffsetType = clsT.getTbGlobalData(lKeyID, "Text1")
+            If strOffsetType = "0" Then
+                lKekka = llow1 + intOffset
             Else
-                lKekka = CLng(llow1 * (100 + llow) / 100)
+                lKekka = CLng(llow1 * (100 + intOffset) / 100)
 
             End If
 
