@@ -119,7 +119,6 @@ Module mFunction
             getObjeBrowser = False
 
             Dim intI As Integer
-            intI = 1
 
             For intI = 1 To 5
                 Try
@@ -158,7 +157,6 @@ Module mFunction
             getHTMLDoc = Nothing
             Dim nowDt As DateTime = DateTime.Now
             Dim intI As Integer
-            intI = 1
 
             For intI = 1 To 5
                 Try
@@ -672,7 +670,7 @@ Module mFunction
                 strSYOHIN_MEASIN = drB("SYOHIN_MEASIN").ToString
 
             End If
-            '①－２出品データ
+            '出品データ
             Dim intPaging As Integer
             For intPaging = 0 To 999 '1～999
                 intA = 1
@@ -922,8 +920,6 @@ Module mFunction
             Dim intT3 As Integer
             Dim Column4 As DataGridViewColumn
             Dim i As Integer
-
-            setgvMain = False
 
             For Each Column4 In lgvMain.Columns
                 Column4.DefaultCellStyle.WrapMode = DataGridViewTriState.True
@@ -1363,12 +1359,10 @@ Module mFunction
         Try
             Dim obj As Object
             Dim min As Integer
-            Dim once As Integer
 
             min = 9999999
             For Each obj In Arg
-                once = CInt(obj)
-                min = Math.Min(once, min)
+                min = Math.Min(CInt(obj), min)
             Next
 
             getMin = min
