@@ -36,11 +36,11 @@ Public Class fKakakuSet
                 ' With several rows, each one overwrites the controls, so the last row's values
                 ' are shown.
                 For Each objDRow As DataRow In objDTab.Rows
-                    Dim strSKU As String = objDRow("KoteiHendoNo").ToString
+                    Dim strKoteiHendoNo As String = objDRow("KoteiHendoNo").ToString
                     Dim strKotei As String = objDRow("KoteiKakaku").ToString
                     Dim strLow As String = objDRow("HendoLow").ToString
                     Dim strHigh As String = objDRow("HendoHigh").ToString
-                    Select Case strSKU
+                    Select Case strKoteiHendoNo
                         Case 1 '固定
                             rdoKotei.Checked = True
                         Case 2 '変動
@@ -79,14 +79,14 @@ Public Class fKakakuSet
             Dim strKotei As String
             Dim strHigh As String
             Dim strLow As String
-            Dim strSKU As String = CStr(0)
+            Dim strKoteiHendoNo As String = "0"
 
             If rdoKotei.Checked = True Then
-                strSKU = CStr(1) '固定
+                strKoteiHendoNo = "1" '固定
             ElseIf rdoHendo.Checked = True Then
-                strSKU = CStr(2) '変動
+                strKoteiHendoNo = "2" '変動
             ElseIf rdoKyotu.Checked = True Then
-                strSKU = CStr(9) '共通
+                strKoteiHendoNo = "9" '共通
             End If
             strKotei = txtKotei.Text
             strLow = txtLow.Text
@@ -97,7 +97,7 @@ Public Class fKakakuSet
             If Not objDTab Is Nothing AndAlso objDTab.Rows.Count <> 0 Then
                 For Each objDRow As DataRow In objDTab.Rows
                     ' Every row for the SKU gets the same values.
-                    objDRow("KOTEIHENDONO") = strSKU
+                    objDRow("KOTEIHENDONO") = strKoteiHendoNo
                     objDRow("KOTEIKAKAKU") = strKotei
                     objDRow("HENDOLOW") = strLow
                     objDRow("HENDOHIGH") = strHigh
