@@ -4,7 +4,7 @@ Public Class fKakakuUpdate
     ''' Each key stands for one condition pairing. Its digits also build the control names txtNNN_1,
     ''' cmbNNN_2 and cmbNNN_3, so a key without matching controls is skipped silently.
     ''' </summary>
-    Private WkNumber() As Integer = {100, 101, 102, 103, 104, 110, 111, 112, 113, 114, _
+    Private RuleKeyIDs() As Integer = {100, 101, 102, 103, 104, 110, 111, 112, 113, 114, _
                                         120, 121, 122, 123, 124, 130, 131, 132, 133, 134, _
                                         140, 141, 142, 143, 144}
 
@@ -14,7 +14,7 @@ Public Class fKakakuUpdate
         Try
             Dim clsTbl As New clsTable
             Dim I As Integer
-            Dim Kaniteki As Integer
+            Dim intRuleValue As Integer
             Dim ctls() As Control
             Dim cmb2 As ComboBox
             Dim cmb3 As ComboBox
@@ -23,23 +23,23 @@ Public Class fKakakuUpdate
             txtGlobalLow.Text = clsTbl.getTbGlobalData(5, "Number1")
             txtGlobalHigh.Text = clsTbl.getTbGlobalData(6, "Number1")
 
-            For I = 0 To UBound(WkNumber)
+            For I = 0 To UBound(RuleKeyIDs)
                 '文字列を格納する。
-                Kaniteki = clsTbl.getTbGlobalData(WkNumber(I), "Number1")
-                ctls = Me.Controls.Find("txt" & WkNumber(I).ToString & "_1", True)
+                intRuleValue = clsTbl.getTbGlobalData(RuleKeyIDs(I), "Number1")
+                ctls = Me.Controls.Find("txt" & RuleKeyIDs(I).ToString & "_1", True)
                 If ctls.Length > 0 Then
                     ' Number1 holds the offset, with its sign giving the direction. The box shows
                     ' only the magnitude, and the sign is rebuilt from cmbNNN_3 on save.
-                    If Kaniteki > 0 Then
-                        CType(ctls(0), TextBox).Text = Kaniteki
+                    If intRuleValue > 0 Then
+                        CType(ctls(0), TextBox).Text = intRuleValue
                     Else
-                        CType(ctls(0), TextBox).Text = Kaniteki * -1
+                        CType(ctls(0), TextBox).Text = intRuleValue * -1
                     End If
                 End If
 
                 'コンボボックスを初期化、格納する。
-                Kaniteki = clsTbl.getTbGlobalData(WkNumber(I), "Text1")
-                ctls = Me.Controls.Find("cmb" & WkNumber(I).ToString & "_2", True)
+                intRuleValue = clsTbl.getTbGlobalData(RuleKeyIDs(I), "Text1")
+                ctls = Me.Controls.Find("cmb" & RuleKeyIDs(I).ToString & "_2", True)
                 If ctls.Length > 0 Then
                     cmb2 = CType(ctls(0), ComboBox)
                     cmb2.Items.Clear()
@@ -48,12 +48,12 @@ Public Class fKakakuUpdate
                     cmb2.DropDownStyle = ComboBoxStyle.DropDownList
                     ' Text1 holds the unit index, 0 for yen and 1 for percent. Any other value
                     ' throws here, and the Catch then leaves the remaining rows unloaded.
-                    cmb2.Text = cmb2.GetItemText(cmb2.Items.Item(Kaniteki))
+                    cmb2.Text = cmb2.GetItemText(cmb2.Items.Item(intRuleValue))
                     cmb2 = Nothing
                 End If
 
-                Kaniteki = clsTbl.getTbGlobalData(WkNumber(I), "Number1")
-                ctls = Me.Controls.Find("cmb" & WkNumber(I).ToString & "_3", True)
+                intRuleValue = clsTbl.getTbGlobalData(RuleKeyIDs(I), "Number1")
+                ctls = Me.Controls.Find("cmb" & RuleKeyIDs(I).ToString & "_3", True)
                 If ctls.Length > 0 Then
                     cmb3 = CType(ctls(0), ComboBox)
                     ' The items are rebuilt as 低い then 高い, so index 0 means lower. Save negates
@@ -63,7 +63,7 @@ Public Class fKakakuUpdate
                     cmb3.Items.Add("高い")
                     cmb3.DropDownStyle = ComboBoxStyle.DropDownList
                     ' A stored zero shows as higher.
-                    If Kaniteki < 0 Then
+                    If intRuleValue < 0 Then
                         cmb3.Text = cmb3.GetItemText(cmb3.Items.Item(0))
                     Else
                         cmb3.Text = cmb3.GetItemText(cmb3.Items.Item(1))
@@ -92,7 +92,7 @@ Public Class fKakakuUpdate
             Dim dtData As DataTable
             Dim strHigh As String
             Dim strLow As String
-            Dim Zahyou As Integer = 0
+            Dim intOffset As Integer = 0
             Dim I As Integer
 
             'Global DB範囲を更新する。
@@ -116,35 +116,35 @@ Public Class fKakakuUpdate
                 End If
             Next
 
-            For I = 0 To UBound(WkNumber)
-                ctls = Me.Controls.Find("txt" & WkNumber(I).ToString & "_1", True)
+            For I = 0 To UBound(RuleKeyIDs)
+                ctls = Me.Controls.Find("txt" & RuleKeyIDs(I).ToString & "_1", True)
                 If ctls.Length = 0 Then Continue For
                 ' Zero, blank and non-numeric offsets are refused. Rows already saved in this loop
                 ' stay written, and the form stays open.
                 If IsNumeric(CType(ctls(0), TextBox).Text) AndAlso _
                         CInt(CType(ctls(0), TextBox).Text) > 0 Then
-                    Zahyou = CType(ctls(0), TextBox).Text
+                    intOffset = CType(ctls(0), TextBox).Text
                 Else
                     Call ShowMsgBox(1, "未入力・マイナス・数値以外のデータが存在します。")
                     Exit Sub
                 End If
 
-                ctls = Me.Controls.Find("cmb" & WkNumber(I).ToString & "_2", True)
+                ctls = Me.Controls.Find("cmb" & RuleKeyIDs(I).ToString & "_2", True)
                 If ctls.Length > 0 Then
-                    If Not clsTbl.setTbGlobalData(WkNumber(I), "Text1", _
+                    If Not clsTbl.setTbGlobalData(RuleKeyIDs(I), "Text1", _
                                                     CType(ctls(0), ComboBox).SelectedIndex) Then
                         Call ShowMsgBox(9, "ＤＢ更新失敗")
                     End If
                 End If
 
-                ctls = Me.Controls.Find("cmb" & WkNumber(I).ToString & "_3", True)
+                ctls = Me.Controls.Find("cmb" & RuleKeyIDs(I).ToString & "_3", True)
                 If ctls.Length > 0 Then
                     ' Example: 50 with 低い is stored as -50 in Number1.
                     If CType(ctls(0), ComboBox).SelectedIndex = 0 Then
-                        Zahyou = Zahyou * -1
+                        intOffset = intOffset * -1
                     End If
-                    If Not clsTbl.setTbGlobalData(WkNumber(I), "Number1", _
-                                                    Zahyou) Then
+                    If Not clsTbl.setTbGlobalData(RuleKeyIDs(I), "Number1", _
+                                                    intOffset) Then
                         Call ShowMsgBox(9, "ＤＢ更新失敗")
                     End If
                 End If
