@@ -26,7 +26,7 @@ Partial Class fSyosai
         Me.Label3 = New System.Windows.Forms.Label()
         Me.cmbKousin = New System.Windows.Forms.ComboBox()
         Me.cmdSave = New System.Windows.Forms.Button()
-        Me.cmdSokudo = New System.Windows.Forms.ComboBox()
+        Me.cmbSokudo = New System.Windows.Forms.ComboBox()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.btnSyohinDel = New System.Windows.Forms.Button()
         Me.Label2 = New System.Windows.Forms.Label()
@@ -71,14 +71,14 @@ Partial Class fSyosai
         Me.cmdSave.Text = "保存"
         Me.cmdSave.UseVisualStyleBackColor = True
         '
-        'cmdSokudo
+        'cmbSokudo
         '
-        Me.cmdSokudo.FormattingEnabled = True
-        Me.cmdSokudo.Items.AddRange(New Object() {"円", "％"})
-        Me.cmdSokudo.Location = New System.Drawing.Point(111, 123)
-        Me.cmdSokudo.Name = "cmdSokudo"
-        Me.cmdSokudo.Size = New System.Drawing.Size(95, 20)
-        Me.cmdSokudo.TabIndex = 3
+        Me.cmbSokudo.FormattingEnabled = True
+        Me.cmbSokudo.Items.AddRange(New Object() {"円", "％"})
+        Me.cmbSokudo.Location = New System.Drawing.Point(111, 123)
+        Me.cmbSokudo.Name = "cmbSokudo"
+        Me.cmbSokudo.Size = New System.Drawing.Size(95, 20)
+        Me.cmbSokudo.TabIndex = 3
         '
         'Label1
         '
@@ -144,7 +144,7 @@ Partial Class fSyosai
         Me.Controls.Add(Me.Label4)
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.btnSyohinDel)
-        Me.Controls.Add(Me.cmdSokudo)
+        Me.Controls.Add(Me.cmbSokudo)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.cmdSave)
         Me.Controls.Add(Me.cmbKousin)
@@ -160,7 +160,7 @@ Partial Class fSyosai
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents cmbKousin As System.Windows.Forms.ComboBox
     Friend WithEvents cmdSave As System.Windows.Forms.Button
-    Friend WithEvents cmdSokudo As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbSokudo As System.Windows.Forms.ComboBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents btnSyohinDel As System.Windows.Forms.Button
     Friend WithEvents Label2 As System.Windows.Forms.Label

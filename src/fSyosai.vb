@@ -80,7 +80,7 @@ Public Class fSyosai
 
             '回線速度
             lngSokudo = objTable.getTbGlobalData(18, "Number1")
-            objControl = Me.Controls.Find("cmdSokudo", True)
+            objControl = Me.Controls.Find("cmbSokudo", True)
             If objControl.Length > 0 Then
                 With CType(objControl(0), ComboBox)
                     .Items.Clear()
@@ -168,7 +168,7 @@ Public Class fSyosai
             End If
 
             '回線速度
-            objControl = Me.Controls.Find("cmdSokudo", True)
+            objControl = Me.Controls.Find("cmbSokudo", True)
             If objControl.Length > 0 Then
                 With CType(objControl(0), ComboBox)
                     ' As with the interval, no selection saves 5000, the middle item's value.

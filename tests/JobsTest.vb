@@ -188,7 +188,7 @@ Public Class JobsTest
         Dim main As fMain = StartMain()
         Answer(Of fSyosai)(Sub(f)
                                f.cmbKousin.SelectedIndex = 3
-                               f.cmdSokudo.SelectedIndex = 0
+                               f.cmbSokudo.SelectedIndex = 0
                                f.cmdSave.PerformClick()
                            End Sub)
         main.詳細設定GToolStripMenuItem1.PerformClick()
