@@ -652,7 +652,7 @@ Module mFunction
             Dim intSYOHIN_MEKAKAKU As Integer = 0
             Dim intSYOHIN_MESORYO As Integer = 0
 
-            Dim intTenpoNamEType As Integer = 0
+            Dim intTenpoNameType As Integer = 0
 
             Dim blTenpoNameMeget As Boolean = False
 
@@ -749,7 +749,7 @@ Module mFunction
                                 '値が見つからないときは、-1を返す
                                 If lngFind < 0 Then
                                     strVal = ""
-                                    intTenpoNamEType = 1
+                                    intTenpoNameType = 1
                                 Else
                                     strVal = Left(strVal, CInt(lngFind)).Trim
                                 End If
@@ -764,8 +764,8 @@ Module mFunction
 
                         '※店舗名metaがないのがある。
                         '有り合ったなのを使う。
-                        If strTenpoName = "" AndAlso obj.tagName = "IMG" AndAlso intTenpoNamEType = 2 Then
-                            intTenpoNamEType = 0
+                        If strTenpoName = "" AndAlso obj.tagName = "IMG" AndAlso intTenpoNameType = 2 Then
+                            intTenpoNameType = 0
                             If Not obj.getAttribute("ALT") Is Nothing Then
                                 strTenpoName = obj.getAttribute("ALT").ToString()
 
@@ -776,7 +776,7 @@ Module mFunction
 
                             End If
                         End If
-                        If intTenpoNamEType = 1 Then intTenpoNamEType = 2
+                        If intTenpoNameType = 1 Then intTenpoNameType = 2
                         If strTenpoName = strMeTenpoName AndAlso blTenpoNameMeget = False Then
                             blTenpoNameMeget = True
                             If intSYOHIN_MEKAKAKU <> 0 Then
@@ -1191,51 +1191,51 @@ Module mFunction
 
                 Select Case (strSYOHIN_MECONDITION)
                     Case "可"
-                        intKakaku1 = KakaKuAdd(100, intKakaku1)
-                        intKakaku2 = KakaKuAdd(101, intKakaku2)
-                        intKakaku3 = KakaKuAdd(102, intKakaku3)
-                        intKakaku4 = KakaKuAdd(103, intKakaku4)
-                        intKakaku5 = KakaKuAdd(104, intKakaku5)
+                        intKakaku1 = KakakuAdd(100, intKakaku1)
+                        intKakaku2 = KakakuAdd(101, intKakaku2)
+                        intKakaku3 = KakakuAdd(102, intKakaku3)
+                        intKakaku4 = KakakuAdd(103, intKakaku4)
+                        intKakaku5 = KakakuAdd(104, intKakaku5)
                         If intKakaku1 = -1 Or intKakaku2 = -1 Or intKakaku3 = -1 Or intKakaku4 = -1 Or intKakaku5 = -1 Then
                             LogWrite(9, "mFunction.vb", "AmazonEdit", "価格を設定_可_llowKakaku1:" & intKakaku1.ToString & "_llowKakaku2:" & intKakaku2.ToString & "_llowKakaku3:" & intKakaku3.ToString & "_llowKakaku4:" & intKakaku4.ToString & "_llowKakaku5:" & intKakaku5.ToString)
                             Exit Function
                         End If
                     Case "良い"
-                        intKakaku1 = KakaKuAdd(110, intKakaku1)
-                        intKakaku2 = KakaKuAdd(111, intKakaku2)
-                        intKakaku3 = KakaKuAdd(112, intKakaku3)
-                        intKakaku4 = KakaKuAdd(113, intKakaku4)
-                        intKakaku5 = KakaKuAdd(114, intKakaku5)
+                        intKakaku1 = KakakuAdd(110, intKakaku1)
+                        intKakaku2 = KakakuAdd(111, intKakaku2)
+                        intKakaku3 = KakakuAdd(112, intKakaku3)
+                        intKakaku4 = KakakuAdd(113, intKakaku4)
+                        intKakaku5 = KakakuAdd(114, intKakaku5)
                         If intKakaku1 = -1 Or intKakaku2 = -1 Or intKakaku3 = -1 Or intKakaku4 = -1 Or intKakaku5 = -1 Then
                             LogWrite(9, "mFunction.vb", "AmazonEdit", "価格を設定_良い_llowKakaku1:" & intKakaku1.ToString & "_llowKakaku2:" & intKakaku2.ToString & "_llowKakaku3:" & intKakaku3.ToString & "_llowKakaku4:" & intKakaku4.ToString & "_llowKakaku5:" & intKakaku5.ToString)
                             Exit Function
                         End If
                     Case "非常に良い"
-                        intKakaku1 = KakaKuAdd(120, intKakaku1)
-                        intKakaku2 = KakaKuAdd(121, intKakaku2)
-                        intKakaku3 = KakaKuAdd(122, intKakaku3)
-                        intKakaku4 = KakaKuAdd(123, intKakaku4)
-                        intKakaku5 = KakaKuAdd(124, intKakaku5)
+                        intKakaku1 = KakakuAdd(120, intKakaku1)
+                        intKakaku2 = KakakuAdd(121, intKakaku2)
+                        intKakaku3 = KakakuAdd(122, intKakaku3)
+                        intKakaku4 = KakakuAdd(123, intKakaku4)
+                        intKakaku5 = KakakuAdd(124, intKakaku5)
                         If intKakaku1 = -1 Or intKakaku2 = -1 Or intKakaku3 = -1 Or intKakaku4 = -1 Or intKakaku5 = -1 Then
                             LogWrite(9, "mFunction.vb", "AmazonEdit", "価格を設定_非常に良い_llowKakaku1:" & intKakaku1.ToString & "_llowKakaku2:" & intKakaku2.ToString & "_llowKakaku3:" & intKakaku3.ToString & "_llowKakaku4:" & intKakaku4.ToString & "_llowKakaku5:" & intKakaku5.ToString)
                             Exit Function
                         End If
                     Case "ほぼ新品"
-                        intKakaku1 = KakaKuAdd(130, intKakaku1)
-                        intKakaku2 = KakaKuAdd(131, intKakaku2)
-                        intKakaku3 = KakaKuAdd(132, intKakaku3)
-                        intKakaku4 = KakaKuAdd(133, intKakaku4)
-                        intKakaku5 = KakaKuAdd(134, intKakaku5)
+                        intKakaku1 = KakakuAdd(130, intKakaku1)
+                        intKakaku2 = KakakuAdd(131, intKakaku2)
+                        intKakaku3 = KakakuAdd(132, intKakaku3)
+                        intKakaku4 = KakakuAdd(133, intKakaku4)
+                        intKakaku5 = KakakuAdd(134, intKakaku5)
                         If intKakaku1 = -1 Or intKakaku2 = -1 Or intKakaku3 = -1 Or intKakaku4 = -1 Or intKakaku5 = -1 Then
                             LogWrite(9, "mFunction.vb", "AmazonEdit", "価格を設定_ほぼ新品_llowKakaku1:" & intKakaku1.ToString & "_llowKakaku2:" & intKakaku2.ToString & "_llowKakaku3:" & intKakaku3.ToString & "_llowKakaku4:" & intKakaku4.ToString & "_llowKakaku5:" & intKakaku5.ToString)
                             Exit Function
                         End If
                     Case "新品"
-                        intKakaku1 = KakaKuAdd(140, intKakaku1)
-                        intKakaku2 = KakaKuAdd(141, intKakaku2)
-                        intKakaku3 = KakaKuAdd(142, intKakaku3)
-                        intKakaku4 = KakaKuAdd(143, intKakaku4)
-                        intKakaku5 = KakaKuAdd(144, intKakaku5)
+                        intKakaku1 = KakakuAdd(140, intKakaku1)
+                        intKakaku2 = KakakuAdd(141, intKakaku2)
+                        intKakaku3 = KakakuAdd(142, intKakaku3)
+                        intKakaku4 = KakakuAdd(143, intKakaku4)
+                        intKakaku5 = KakakuAdd(144, intKakaku5)
                         If intKakaku1 = -1 Or intKakaku2 = -1 Or intKakaku3 = -1 Or intKakaku4 = -1 Or intKakaku5 = -1 Then
                             LogWrite(9, "mFunction.vb", "AmazonEdit", "価格を設定_新品_llowKakaku1:" & intKakaku1.ToString & "_llowKakaku2:" & intKakaku2.ToString & "_llowKakaku3:" & intKakaku3.ToString & "_llowKakaku4:" & intKakaku4.ToString & "_llowKakaku5:" & intKakaku5.ToString)
                             Exit Function
@@ -1317,18 +1317,18 @@ Module mFunction
     End Function
 #End Region
 
-#Region "KakaKuAdd"
-    Public Function KakaKuAdd(ByVal lKeyID As Integer, ByVal llow1 As Integer) As Integer
+#Region "KakakuAdd"
+    Public Function KakakuAdd(ByVal lKeyID As Integer, ByVal llow1 As Integer) As Integer
 
         Try
-            KakaKuAdd = -1
+            KakakuAdd = -1
 
             Dim clsT As New clsTable
             Dim intOffset As Integer
             Dim strOffsetType As String
             Dim lKekka As Long
 
-            If llow1 = 9999999 Then KakaKuAdd = 9999999 : Exit Function
+            If llow1 = 9999999 Then KakakuAdd = 9999999 : Exit Function
 
             intOffset = CInt(clsT.getTbGlobalData(lKeyID, "Number1"))
             strOffsetType = clsT.getTbGlobalData(lKeyID, "Text1")
@@ -1344,11 +1344,11 @@ Module mFunction
             ElseIf lKekka > 9999999 Then
                 lKekka = 9999999
             End If
-            KakaKuAdd = CInt(lKekka)
+            KakakuAdd = CInt(lKekka)
 
         Catch ex As Exception
-            KakaKuAdd = -1
-            LogWrite(9, "mFunction.vb", "KakaKuAdd", "Exception:" + ex.Message)
+            KakakuAdd = -1
+            LogWrite(9, "mFunction.vb", "KakakuAdd", "Exception:" + ex.Message)
             ShowMsgBox(9, ex.Message)
         End Try
     End Function

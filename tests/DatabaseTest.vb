@@ -88,11 +88,11 @@ Public Class DatabaseTest
         Table.setTbGlobalData(101, "Number1", "-10")
         Table.setTbGlobalData(101, "Text1", "1")
         Table.setTbGlobalData(102, "Number1", "20")
-        Assert.Equal(999, KakaKuAdd(100, 1000))
-        Assert.Equal(900, KakaKuAdd(101, 1000))
-        Assert.Equal(1, KakaKuAdd(100, 1))
-        Assert.Equal(9999999, KakaKuAdd(102, 9999990))
-        Assert.Equal(9999999, KakaKuAdd(100, 9999999))
+        Assert.Equal(999, KakakuAdd(100, 1000))
+        Assert.Equal(900, KakakuAdd(101, 1000))
+        Assert.Equal(1, KakakuAdd(100, 1))
+        Assert.Equal(9999999, KakakuAdd(102, 9999990))
+        Assert.Equal(9999999, KakakuAdd(100, 9999999))
     End Sub
 
     <Fact>
